@@ -1,0 +1,81 @@
+Imports System.Reflection
+Imports BRIVERIA
+
+''' <summary>The help dialog, opened from the quantities dialog's Help button.</summary>
+Public Class HelpTests
+    Private Shared Sub ShowMainDialog()
+        OpenDrawing("layer; 0", "style; Standard; 0", "network; Storm", "pipe; 12 inch; 1; 1; 1; 1")
+        Using dialog As New MainDialog2013
+            Autodesk.AutoCAD.ApplicationServices.Application.ShowModalDialog(dialog)
+        End Using
+    End Sub
+
+    ''' <summary>The step that clicks the dialog's Help button.</summary>
+    Private Shared ReadOnly ClickHelp As Action(Of Form) = Sub(f) CType(f, MainDialog2013).btnHelp.PerformClick()
+
+    <Fact>
+    Public Sub HelpShowsUsageLogoAndVersionAndOkOrCancelClosesIt()
+        Dim version As String = Nothing, usage As String = Nothing, logo As Size
+        Dim results As New List(Of DialogResult)
+        Answer(AddressOf ShowMainDialog,
+            ClickHelp,
+            Sub(f)
+                Dim help As Help = CType(f, Help)
+                version = help.lblVersion.Text
+                usage = help.TextBox1.Text
+                logo = help.PictureBox1.Image.Size
+                help.OK_Button.PerformClick()
+                results.Add(help.DialogResult)
+            End Sub,
+            ClickHelp,
+            Sub(f)
+                CType(f, Help).Cancel_Button.PerformClick()
+                results.Add(f.DialogResult)
+            End Sub,
+            Sub(f) f.Close())
+        Assert.Matches("^App Version: [0-9]+\.[0-9]+\.[0-9]+\.[0-9]+$", version)
+        Assert.Contains("Create MTEXT Label", usage)
+        Assert.Equal(New Size(64, 64), logo)
+        Assert.Equal("OK Cancel", String.Join(" ", results))
+    End Sub
+
+    <Fact>
+    Public Sub EachLinkIsMarkedVisitedAndOpenedWithIExplore()
+        ' IExplore on PATH runs the stand-in, its output kept in a file.
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Dim opened As String = Path.Combine(folder, "opened.txt")
+        Dim standIn As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory.Replace(Path.Combine("tests", "bin"), Path.Combine("stubs", "IExplore", "bin")), "IExplore")
+        File.WriteAllText(Path.Combine(folder, "IExplore"), "#!/bin/sh" & vbLf & "exec """ & standIn & """ ""$@"" >> """ & opened & """" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & Path.Combine(folder, "IExplore")).WaitForExit()
+        Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", folder & ":" & oldPath)
+        Dim visited As New List(Of Boolean)
+        Try
+            Answer(AddressOf ShowMainDialog,
+                ClickHelp,
+                Sub(f)
+                    Dim help As Help = CType(f, Help)
+                    For Each link As LinkLabel In {help.linkMELMEVEX, help.linkExchange, help.linkFacebook, help.linkLinkedIn, help.linkYouTube}
+                        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+                        visited.Add(link.LinkVisited)
+                    Next
+                    f.Close()
+                End Sub,
+                Sub(f) f.Close())
+        Finally
+            Environment.SetEnvironmentVariable("PATH", oldPath)
+        End Try
+        Dim expected As String() = {"http://www.contoso-engineering.example",
+            "http://apps.exchange.autodesk.com/CIV3D/list/search?facet=author/Contoso+Engineering%2c+LLC",
+            "https://www.facebook.com/ContosoEngineering?ref=hl", "http://www.linkedin.com/company/contoso-engineering?trk=tyah",
+            "http://www.youtube.com/user/contosoengineering?feature=mhee"}
+        Dim lines As String() = {}
+        For tries As Integer = 1 To 100
+            If File.Exists(opened) Then lines = File.ReadAllLines(opened)
+            If lines.Length = expected.Length Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal(expected.Select(Function(url) "IExplore stand-in: opening " & url).OrderBy(Function(s) s), lines.OrderBy(Function(s) s))
+        Assert.All(visited, Sub(v) Assert.True(v))
+    End Sub
+End Class
