@@ -10,7 +10,7 @@ Public Class LicenceTests
     <Fact>
     Public Sub CommandWithoutLicenceFileShowsActivationAndIsRefused()
         Dim shown As Boolean = False
-        Dim output As String = Console("", Sub() Answer(AddressOf RunCommand,
+        Dim output As String = CaptureConsole("", Sub() Answer(AddressOf RunCommand,
             Sub(f)
                 shown = TypeOf f Is AppLicensingActivation
                 f.Close()
@@ -24,7 +24,7 @@ Public Class LicenceTests
     Public Sub ActivationShowsRequestCodeAndRefusesEmptyThenWrongCode()
         Dim requestCode As String = Nothing
         Dim messages As List(Of String) = Nothing
-        Dim output As String = Console("", Sub() messages = Answer(AddressOf RunCommand,
+        Dim output As String = CaptureConsole("", Sub() messages = Answer(AddressOf RunCommand,
             Sub(f)
                 Dim dialog As AppLicensingActivation = CType(f, AppLicensingActivation)
                 requestCode = dialog.tbxReqCode.Text
@@ -48,7 +48,7 @@ Public Class LicenceTests
     <Fact>
     Public Sub ActivationWithoutRequestCodeTellsOfItAndCloses()
         Dim messages As List(Of String) = Nothing
-        Console("", Sub() messages = Answer(AddressOf RunCommand,
+        CaptureConsole("", Sub() messages = Answer(AddressOf RunCommand,
             Sub(f)
                 Dim dialog As AppLicensingActivation = CType(f, AppLicensingActivation)
                 dialog.tbxReqCode.Text = ""

@@ -161,7 +161,7 @@ Public Class MainDialogTests
     <Fact>
     Public Sub CreateMtextAsksForPointAndAddsTheShownReport()
         Dim shown As String = Nothing, open As Boolean = True
-        Dim output As String = Console("5,6" & vbLf, Sub() Show(TwoNetworks, Sub(d)
+        Dim output As String = CaptureConsole("5,6" & vbLf, Sub() Show(TwoNetworks, Sub(d)
                                                                                 d.rb2DCenCen.PerformClick()
                                                                                 d.cbxAllCaps.Checked = True
                                                                                 d.cbxLayer.Text = "0"
@@ -184,7 +184,7 @@ Public Class MainDialogTests
 
     <Fact>
     Public Sub AnnotativeStyleGivesAnnotativeMtextWithoutHeight()
-        Console("1,2,3" & vbLf, Sub() Show(TwoNetworks, Sub(d)
+        CaptureConsole("1,2,3" & vbLf, Sub() Show(TwoNetworks, Sub(d)
                                                             d.rb3DEdEd.PerformClick()
                                                             d.cbxStyle.Text = "Anno"
                                                             d.btnCreate.PerformClick()
@@ -201,7 +201,7 @@ Public Class MainDialogTests
         Assert.StartsWith("Cannot create MTEXT; no report has been generated.", messages.Single())
         Assert.Empty(MTexts())
         ' An empty line asks again; the end of input cancels.
-        Dim output As String = Console(vbLf, Sub() Show(TwoNetworks, Sub(d)
+        Dim output As String = CaptureConsole(vbLf, Sub() Show(TwoNetworks, Sub(d)
                                                                          d.rb2DCenCen.PerformClick()
                                                                          d.btnCreate.PerformClick()
                                                                      End Sub))

@@ -20,7 +20,7 @@ Friend Module TestSupport
     End Function
 
     ''' <summary>Runs body with standard input given and returns what it wrote to standard output.</summary>
-    Function Console(input As String, body As Action) As String
+    Function CaptureConsole(input As String, body As Action) As String
         Dim output As New StringWriter
         Dim oldIn As TextReader = System.Console.In, oldOut As TextWriter = System.Console.Out
         System.Console.SetIn(New StringReader(input))
