@@ -3,12 +3,7 @@ Imports BRIVERIA
 
 ''' <summary>The help dialog, opened from the quantities dialog's Help button.</summary>
 Public Class HelpTests
-    Private Shared Sub ShowMainDialog()
-        OpenDrawing("layer; 0", "style; Standard; 0", "network; Storm", "pipe; 12 inch; 1; 1; 1; 1")
-        Using dialog As New MainDialog2013
-            Autodesk.AutoCAD.ApplicationServices.Application.ShowModalDialog(dialog)
-        End Using
-    End Sub
+    Private Shared ReadOnly Drawing As String() = {"layer; 0", "style; Standard; 0", "network; Storm", "pipe; 12 inch; 1; 1; 1; 1"}
 
     ''' <summary>The step that clicks the dialog's Help button.</summary>
     Private Shared ReadOnly ClickHelp As Action(Of Form) = Sub(f) CType(f, MainDialog2013).btnHelp.PerformClick()
@@ -17,6 +12,7 @@ Public Class HelpTests
     Public Sub HelpShowsUsageLogoAndVersionAndOkOrCancelClosesIt()
         Dim version As String = Nothing, usage As String = Nothing, logo As Size
         Dim results As New List(Of DialogResult)
+        OpenDrawing(Drawing)
         Answer(AddressOf ShowMainDialog,
             ClickHelp,
             Sub(f)
@@ -51,6 +47,7 @@ Public Class HelpTests
         Environment.SetEnvironmentVariable("PATH", folder & ":" & oldPath)
         Dim visited As New List(Of Boolean)
         Try
+            OpenDrawing(Drawing)
             Answer(AddressOf ShowMainDialog,
                 ClickHelp,
                 Sub(f)

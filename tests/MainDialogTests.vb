@@ -18,16 +18,10 @@ Public Class MainDialogTests
         "Total Number of Structures: 5", "Total Pipe Length for 150 mm: 5.25m", "Total Pipe Length for 300 mm: 27.5m", "",
         "Note: Pipe length totals represent 2D Center of Structure to Center of Structure."}, vbCrLf)
 
-    Private Shared Sub ShowDialog()
-        Using dialog As New MainDialog2013
-            Autodesk.AutoCAD.ApplicationServices.Application.ShowModalDialog(dialog)
-        End Using
-    End Sub
-
     ''' <summary>Shows the dialog over the drawing; the first step acts on it.</summary>
     Private Shared Function Show(drawing As String(), act As Action(Of MainDialog2013), ParamArray more As Action(Of Form)()) As List(Of String)
         OpenDrawing(drawing)
-        Return Answer(AddressOf ShowDialog, New Action(Of Form)() {Sub(f) act(CType(f, MainDialog2013))}.Concat(more).ToArray())
+        Return Answer(AddressOf ShowMainDialog, New Action(Of Form)() {Sub(f) act(CType(f, MainDialog2013))}.Concat(more).ToArray())
     End Function
 
     Private Shared Function Items(box As ComboBox) As String()
@@ -52,7 +46,7 @@ Public Class MainDialogTests
     Public Sub DrawingWithoutPipeNetworksClosesWithMessage()
         OpenDrawing("layer; 0", "style; Standard; 0", "pressurenetwork; Water")
         ' Only the message box shows; the dialog closes behind it.
-        Dim messages As List(Of String) = Answer(AddressOf ShowDialog, CloseIt)
+        Dim messages As List(Of String) = Answer(AddressOf ShowMainDialog, CloseIt)
         Assert.Equal("Current drawing does not have any pipe networks, exiting command... ", messages.Single())
     End Sub
 

@@ -12,6 +12,13 @@ Friend Module TestSupport
         Return Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.Open(file).Database
     End Function
 
+    ''' <summary>Shows the quantities dialog as the command does, over the active drawing.</summary>
+    Sub ShowMainDialog()
+        Using dialog As New BRIVERIA.MainDialog2013
+            Autodesk.AutoCAD.ApplicationServices.Application.ShowModalDialog(dialog)
+        End Using
+    End Sub
+
     ''' <summary>The MText entities of the active drawing's current space.</summary>
     Function MTexts() As List(Of MText)
         Dim db As Database = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument.Database
