@@ -26,29 +26,28 @@ Public Class Help
         ' Marked visited before launching, so the link changes color even if the browser fails to
         ' start.
         linkMELMEVEX.LinkVisited = True
-        ' Opens Internet Explorer by name with the URL as its argument, not the user's default
-        ' browser.
-        System.Diagnostics.Process.Start("IExplore", "http://www.contoso-engineering.example")
+        ' Opens the URL in the user's default browser.
+        System.Diagnostics.Process.Start("http://www.contoso-engineering.example")
     End Sub
 
     Private Sub linkExchange_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkExchange.LinkClicked
         linkExchange.LinkVisited = True
-        System.Diagnostics.Process.Start("IExplore", "http://apps.exchange.autodesk.com/CIV3D/list/search?facet=author/Contoso+Engineering%2c+LLC")
+        System.Diagnostics.Process.Start("http://apps.exchange.autodesk.com/CIV3D/list/search?facet=author/Contoso+Engineering%2c+LLC")
     End Sub
 
     Private Sub linkFacebook_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkFacebook.LinkClicked
         linkFacebook.LinkVisited = True
-        System.Diagnostics.Process.Start("IExplore", "https://www.facebook.com/ContosoEngineering?ref=hl")
+        System.Diagnostics.Process.Start("https://www.facebook.com/ContosoEngineering?ref=hl")
     End Sub
 
     Private Sub linkLinkedIn_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkLinkedIn.LinkClicked
         linkLinkedIn.LinkVisited = True
-        System.Diagnostics.Process.Start("IExplore", "http://www.linkedin.com/company/contoso-engineering?trk=tyah")
+        System.Diagnostics.Process.Start("http://www.linkedin.com/company/contoso-engineering?trk=tyah")
     End Sub
 
     Private Sub linkYouTube_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkYouTube.LinkClicked
         linkYouTube.LinkVisited = True
-        System.Diagnostics.Process.Start("IExplore", "http://www.youtube.com/user/contosoengineering?feature=mhee")
+        System.Diagnostics.Process.Start("http://www.youtube.com/user/contosoengineering?feature=mhee")
     End Sub
 
 End Class

@@ -36,13 +36,21 @@ Public Class HelpTests
     End Sub
 
     <Fact>
-    Public Sub EachLinkIsMarkedVisitedAndOpenedWithIExplore()
-        ' IExplore on PATH runs the stand-in, its output kept in a file.
+    Public Sub EachLinkIsMarkedVisitedAndOpenedInTheDefaultBrowser()
+        ' No Internet Explorer is on PATH. Mono's shell opens an address by running the program of
+        ' that name found on PATH (its xdg-open step never starts, mono/mono#19836), so each address
+        ' names a script here that records it.
+        Dim expected As String() = {"http://www.contoso-engineering.example",
+            "http://apps.exchange.autodesk.com/CIV3D/list/search?facet=author/Contoso+Engineering%2c+LLC",
+            "https://www.facebook.com/ContosoEngineering?ref=hl", "http://www.linkedin.com/company/contoso-engineering?trk=tyah",
+            "http://www.youtube.com/user/contosoengineering?feature=mhee"}
         Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
         Dim opened As String = Path.Combine(folder, "opened.txt")
-        Dim standIn As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory.Replace(Path.Combine("tests", "bin"), Path.Combine("stubs", "IExplore", "bin")), "IExplore")
-        File.WriteAllText(Path.Combine(folder, "IExplore"), "#!/bin/sh" & vbLf & "exec """ & standIn & """ ""$@"" >> """ & opened & """" & vbLf)
-        Diagnostics.Process.Start("chmod", "+x " & Path.Combine(folder, "IExplore")).WaitForExit()
+        For Each url As String In expected
+            Directory.CreateDirectory(Path.GetDirectoryName(folder & "/" & url))
+            File.WriteAllText(folder & "/" & url, "#!/bin/sh" & vbLf & "echo ""${0#" & folder & "/}"" >> """ & opened & """" & vbLf)
+        Next
+        Diagnostics.Process.Start("chmod", "-R +x " & folder).WaitForExit()
         Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", folder & ":" & oldPath)
         Dim visited As New List(Of Boolean)
@@ -62,17 +70,13 @@ Public Class HelpTests
         Finally
             Environment.SetEnvironmentVariable("PATH", oldPath)
         End Try
-        Dim expected As String() = {"http://www.contoso-engineering.example",
-            "http://apps.exchange.autodesk.com/CIV3D/list/search?facet=author/Contoso+Engineering%2c+LLC",
-            "https://www.facebook.com/ContosoEngineering?ref=hl", "http://www.linkedin.com/company/contoso-engineering?trk=tyah",
-            "http://www.youtube.com/user/contosoengineering?feature=mhee"}
         Dim lines As String() = {}
         For tries As Integer = 1 To 100
             If File.Exists(opened) Then lines = File.ReadAllLines(opened)
             If lines.Length = expected.Length Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.Equal(expected.Select(Function(url) "IExplore stand-in: opening " & url).OrderBy(Function(s) s), lines.OrderBy(Function(s) s))
+        Assert.Equal(expected.OrderBy(Function(s) s), lines.OrderBy(Function(s) s))
         Assert.All(visited, Sub(v) Assert.True(v))
     End Sub
 End Class
