@@ -561,7 +561,12 @@ Public Class MainDialog2013
                     ' The height is not set in this branch.
                     pTxt.Annotative = 0
                 Else
-                    ' CDbl follows the current culture. Text that is not a number throws here.
+                    ' CDbl follows the current culture. Text that is not a number is refused, and
+                    ' the uncommitted transaction adds nothing.
+                    If Not IsNumeric(Me.tbxTxtHt.Text) Then
+                        MsgBox("Text height is not a number, cannot create MTEXT... ")
+                        Exit Sub
+                    End If
                     pTxt.TextHeight = CDbl(Me.tbxTxtHt.Text)
                 End If
 

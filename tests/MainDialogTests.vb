@@ -190,7 +190,7 @@ Public Class MainDialogTests
     End Sub
 
     <Fact>
-    Public Sub NoMtextWithoutReportOrWhenThePointPromptIsCancelled()
+    Public Sub NoMtextWithoutReportOrHeightOrWhenThePointPromptIsCancelled()
         Dim messages As List(Of String) = Show(TwoNetworks, Sub(d) d.btnCreate.PerformClick(), CloseIt)
         Assert.StartsWith("Cannot create MTEXT; no report has been generated.", messages.Single())
         Assert.Empty(MTexts())
@@ -200,6 +200,15 @@ Public Class MainDialogTests
                                                                          d.btnCreate.PerformClick()
                                                                      End Sub))
         Assert.Equal(2, output.Split({"Pick text insertion point: "}, StringSplitOptions.None).Length - 1)
+        Assert.Empty(MTexts())
+        ' An empty height box is refused with a message once the point is picked.
+        Dim refused As List(Of String) = Nothing
+        CaptureConsole("5,6" & vbLf, Sub() refused = Show(TwoNetworks, Sub(d)
+                                                                          d.rb2DCenCen.PerformClick()
+                                                                          d.tbxTxtHt.Text = ""
+                                                                          d.btnCreate.PerformClick()
+                                                                      End Sub, CloseIt))
+        Assert.Equal("Text height is not a number, cannot create MTEXT... ", refused.Single())
         Assert.Empty(MTexts())
     End Sub
 
