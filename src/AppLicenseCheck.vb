@@ -76,7 +76,7 @@ Public Class AppLicenseCheck
             Dim pressurePipeNetworkIds As ObjectIdCollection = doc2.GetPressurePipeNetworkIds
 
             Using tr As Transaction = database.TransactionManager.StartTransaction()
-                If pipeNetworkIds.Count <> 0 Then
+                If pipeNetworkIds.Count <> 0 Or pressurePipeNetworkIds.Count <> 0 Then
                     Using pipeWindow As New MainDialog2013()
                         Application.ShowModalDialog(pipeWindow)
                     End Using
