@@ -22,23 +22,23 @@ Public Class MainDialog2013
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Database
         Dim doc As CivilDocument = Autodesk.Civil.ApplicationServices.CivilApplication.ActiveDocument
 
-        Dim pipeCount As Integer = 0
-        Dim pipesDone As New Collections.Generic.List(Of String)
+        Dim totalStructures As Integer = 0
+        Dim pipeSizesDone As New Collections.Generic.List(Of String)
 
         Using tr As Autodesk.AutoCAD.DatabaseServices.Transaction = db.TransactionManager.StartTransaction
 
             'Gather layers selected text styles
-            Dim layerId As Autodesk.AutoCAD.DatabaseServices.LayerTableRecord = TryCast(db.Clayer.GetObject(OpenMode.ForRead), Autodesk.AutoCAD.DatabaseServices.LayerTableRecord)
+            Dim currentLayer As Autodesk.AutoCAD.DatabaseServices.LayerTableRecord = TryCast(db.Clayer.GetObject(OpenMode.ForRead), Autodesk.AutoCAD.DatabaseServices.LayerTableRecord)
             Me.cbxLayer.DataSource = General.GetLayers()
             ' The combo is a drop-down list, so setting Text selects the entry with the current
             ' layer's name.
-            Me.cbxLayer.Text = layerId.Name
+            Me.cbxLayer.Text = currentLayer.Name
 
-            Dim mTextStyleId As Autodesk.AutoCAD.DatabaseServices.TextStyleTableRecord = TryCast(db.Textstyle.GetObject(OpenMode.ForRead), Autodesk.AutoCAD.DatabaseServices.TextStyleTableRecord)
+            Dim currentStyle As Autodesk.AutoCAD.DatabaseServices.TextStyleTableRecord = TryCast(db.Textstyle.GetObject(OpenMode.ForRead), Autodesk.AutoCAD.DatabaseServices.TextStyleTableRecord)
             Me.cbxStyle.DataSource = General.GetTextStyles()
             ' Binding and then selecting the style can raise cbxStyle_SelectedIndexChanged, which
             ' fills tbxTxtHt for that style.
-            Me.cbxStyle.Text = mTextStyleId.Name
+            Me.cbxStyle.Text = currentStyle.Name
 
 
             'Gather information on networks
@@ -255,20 +255,20 @@ Public Class MainDialog2013
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Database
         Dim doc As CivilDocument = Autodesk.Civil.ApplicationServices.CivilApplication.ActiveDocument
 
-        Dim pipeCount As Integer = 0
-        Dim pipesDone As New Collections.Generic.List(Of String)
-        Dim secondPipesDone As New Collections.Generic.List(Of String)
+        Dim totalStructures As Integer = 0
+        Dim pipeSizesDone As New Collections.Generic.List(Of String)
+        Dim structSizesDone As New Collections.Generic.List(Of String)
 
         Using tr As Autodesk.AutoCAD.DatabaseServices.Transaction = db.TransactionManager.StartTransaction
 
             'Gather layers selected text styles
-            Dim layerId As Autodesk.AutoCAD.DatabaseServices.LayerTableRecord = TryCast(db.Clayer.GetObject(OpenMode.ForRead), Autodesk.AutoCAD.DatabaseServices.LayerTableRecord)
+            Dim currentLayer As Autodesk.AutoCAD.DatabaseServices.LayerTableRecord = TryCast(db.Clayer.GetObject(OpenMode.ForRead), Autodesk.AutoCAD.DatabaseServices.LayerTableRecord)
             Me.cbxLayer.DataSource = General.GetLayers()
-            Me.cbxLayer.Text = layerId.Name
+            Me.cbxLayer.Text = currentLayer.Name
 
-            Dim mTextStyleId As Autodesk.AutoCAD.DatabaseServices.TextStyleTableRecord = TryCast(db.Textstyle.GetObject(OpenMode.ForRead), Autodesk.AutoCAD.DatabaseServices.TextStyleTableRecord)
+            Dim currentStyle As Autodesk.AutoCAD.DatabaseServices.TextStyleTableRecord = TryCast(db.Textstyle.GetObject(OpenMode.ForRead), Autodesk.AutoCAD.DatabaseServices.TextStyleTableRecord)
             Me.cbxStyle.DataSource = General.GetTextStyles()
-            Me.cbxStyle.Text = mTextStyleId.Name
+            Me.cbxStyle.Text = currentStyle.Name
 
             'Gather information on networks
             '----------------------------------------------
@@ -285,9 +285,8 @@ Public Class MainDialog2013
                 'Gather counts of structures
                 Dim structIds As ObjectIdCollection = curNetwork.GetStructureIds
                 message = message & "Number of structures: " & structIds.Count
-                ' Despite its name, pipeCount adds up structures from all networks. It is printed
-                ' as the total number of structures.
-                pipeCount += structIds.Count
+                ' Structures from all networks are added up for the total number of structures.
+                totalStructures += structIds.Count
                 'Gather counts of structure types
                 If cbxStructureType.Checked Then
                     Dim structTyp As New Collections.Generic.List(Of String)
@@ -301,8 +300,8 @@ Public Class MainDialog2013
                             Dim structSize As String = iStructure.PartSizeName
                             Dim sDone As Integer = 0
                             If Not structTyp.Count = 0 Then
-                                For Each honeyItem In structTyp
-                                    If honeyItem = structSize Then
+                                For Each sizeName In structTyp
+                                    If sizeName = structSize Then
                                         sDone = sDone + 1
                                     End If
                                 Next
@@ -313,19 +312,19 @@ Public Class MainDialog2013
                                 structTyp.Add(structSize)
                             End If
                             Dim secDone As Integer = 0
-                            ' secondPipesDone collects the distinct structure sizes across all
+                            ' structSizesDone collects the distinct structure sizes across all
                             ' networks. The totals after the network loop use it.
-                            If Not secondPipesDone.Count = 0 Then
-                                For Each honeyItem In secondPipesDone
-                                    If honeyItem = structSize Then
+                            If Not structSizesDone.Count = 0 Then
+                                For Each sizeName In structSizesDone
+                                    If sizeName = structSize Then
                                         secDone = secDone + 1
                                     End If
                                 Next
                                 If secDone = 0 Then
-                                    secondPipesDone.Add(structSize)
+                                    structSizesDone.Add(structSize)
                                 End If
                             Else
-                                secondPipesDone.Add(structSize)
+                                structSizesDone.Add(structSize)
                             End If
                         End If
                     Next
@@ -333,7 +332,7 @@ Public Class MainDialog2013
                     ' before "8 inch".
                     structTyp.Sort()
                     'Gather count of each structure type
-                    For Each honey In structTyp
+                    For Each sizeName In structTyp
                         Dim structCount As Integer = 0
                         For Each subitem In structIds
                             Dim iStructId As ObjectId = Nothing
@@ -343,13 +342,13 @@ Public Class MainDialog2013
                             'Part is not a InvertPoint; do not try to find information on the part.
                             If Not iStructure.PartType = 101 Then
                                 Dim structSize As String = iStructure.PartSizeName
-                                If honey = structSize Then
+                                If sizeName = structSize Then
                                     structCount = structCount + 1
                                 End If
                             End If
                         Next
                         'add structure count to message string
-                        message = message & vbCrLf & "Structure Count for " & honey & ": " & structCount
+                        message = message & vbCrLf & "Structure Count for " & sizeName & ": " & structCount
                     Next
                 End If
                 'Gather counts of pipes
@@ -375,19 +374,19 @@ Public Class MainDialog2013
                         pipeTyp.Add(pipeSize)
                     End If
                     Dim secondPipeDone As Integer = 0
-                    ' pipesDone collects the distinct pipe sizes across all networks. The totals
+                    ' pipeSizesDone collects the distinct pipe sizes across all networks. The totals
                     ' after the network loop use it.
-                    If Not pipesDone.Count = 0 Then
-                        For Each item In pipesDone
+                    If Not pipeSizesDone.Count = 0 Then
+                        For Each item In pipeSizesDone
                             If item = pipeSize Then
                                 secondPipeDone = secondPipeDone + 1
                             End If
                         Next
                         If secondPipeDone = 0 Then
-                            pipesDone.Add(pipeSize)
+                            pipeSizesDone.Add(pipeSize)
                         End If
                     Else
-                        pipesDone.Add(pipeSize)
+                        pipeSizesDone.Add(pipeSize)
                     End If
                 Next
                 pipeTyp.Sort()
@@ -421,14 +420,14 @@ Public Class MainDialog2013
                 reportTxt = reportTxt & message
             Next
             'Compile final results and update form
-            reportTxt = reportTxt & vbCrLf & vbCrLf & "Total Number of Structures: " & pipeCount
+            reportTxt = reportTxt & vbCrLf & vbCrLf & "Total Number of Structures: " & totalStructures
 
             ' Cross-network totals per structure size. Every network is reopened for each size,
             ' and the same PartType 101 exclusion applies.
             If cbxStructureType.Checked Then
-                secondPipesDone.Sort()
+                structSizesDone.Sort()
                 'Gather count of each structure type
-                For Each honey In secondPipesDone
+                For Each sizeName In structSizesDone
                     Dim structCount As Integer = 0
                     For Each item In networkIds
                         Dim net As ObjectId = Nothing
@@ -443,20 +442,20 @@ Public Class MainDialog2013
                             iStructure = TryCast(iStructId.GetObject(OpenMode.ForRead), [Structure])
                             If Not iStructure.PartType = 101 Then
                                 Dim structSize As String = iStructure.PartSizeName
-                                If honey = structSize Then
+                                If sizeName = structSize Then
                                     structCount = structCount + 1
                                 End If
                             End If
                         Next
                     Next
-                    reportTxt = reportTxt & vbCrLf & "Total Structure Count for " & honey & ": " & structCount
+                    reportTxt = reportTxt & vbCrLf & "Total Structure Count for " & sizeName & ": " & structCount
                 Next
             End If
 
             ' Cross-network totals per pipe size, using the same per-pipe rounding as the
             ' per-network figures.
-            pipesDone.Sort()
-            For Each item In pipesDone
+            pipeSizesDone.Sort()
+            For Each item In pipeSizesDone
                 Dim length As Double = 0.0
                 For Each subitem In networkIds
                     Dim net As ObjectId = Nothing
