@@ -22,9 +22,6 @@ Public Class MainDialog2013
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Database
         Dim doc As CivilDocument = Autodesk.Civil.ApplicationServices.CivilApplication.ActiveDocument
 
-        Dim totalStructures As Integer = 0
-        Dim pipeSizesDone As New Collections.Generic.List(Of String)
-
         Using tr As Autodesk.AutoCAD.DatabaseServices.Transaction = db.TransactionManager.StartTransaction
 
             'Gather layers selected text styles
@@ -72,8 +69,7 @@ Public Class MainDialog2013
             ' Re-applies capitals after the rebuild when cbxAllCaps is ticked.
             If Not reportTxt = Nothing Then
                 If cbxAllCaps.Checked Then
-                    Dim upperTxt As String = reportTxt.ToUpper
-                    tbxReport.Text = upperTxt
+                    tbxReport.Text = reportTxt.ToUpper
                 End If
             End If
         End If
@@ -89,8 +85,7 @@ Public Class MainDialog2013
 
             If Not reportTxt = Nothing Then
                 If cbxAllCaps.Checked Then
-                    Dim upperTxt As String = reportTxt.ToUpper
-                    tbxReport.Text = upperTxt
+                    tbxReport.Text = reportTxt.ToUpper
                 End If
             End If
         End If
@@ -106,8 +101,7 @@ Public Class MainDialog2013
 
             If Not reportTxt = Nothing Then
                 If cbxAllCaps.Checked Then
-                    Dim upperTxt As String = reportTxt.ToUpper
-                    tbxReport.Text = upperTxt
+                    tbxReport.Text = reportTxt.ToUpper
                 End If
             End If
         End If
@@ -123,8 +117,7 @@ Public Class MainDialog2013
 
             If Not reportTxt = Nothing Then
                 If cbxAllCaps.Checked Then
-                    Dim upperTxt As String = reportTxt.ToUpper
-                    tbxReport.Text = upperTxt
+                    tbxReport.Text = reportTxt.ToUpper
                 End If
             End If
         End If
@@ -164,8 +157,7 @@ Public Class MainDialog2013
                 End If
             End If
             If cbxAllCaps.Checked Then
-                Dim upperTxt As String = reportTxt.ToUpper
-                tbxReport.Text = upperTxt
+                tbxReport.Text = reportTxt.ToUpper
             End If
         End If
     End Sub
@@ -177,8 +169,7 @@ Public Class MainDialog2013
     Private Sub cbxAllCaps_CheckedChanged(sender As Object, e As EventArgs) Handles cbxAllCaps.CheckedChanged
         If Not reportTxt = Nothing Then
             If cbxAllCaps.Checked Then
-                Dim upperTxt As String = reportTxt.ToUpper
-                tbxReport.Text = upperTxt
+                tbxReport.Text = reportTxt.ToUpper
             Else
                 tbxReport.Text = reportTxt
             End If
@@ -192,8 +183,7 @@ Public Class MainDialog2013
     Private Sub tbxReport_TextChanged(sender As Object, e As EventArgs) Handles tbxReport.TextChanged
         If Not reportTxt = Nothing Then
             If cbxAllCaps.Checked Then
-                Dim upperTxt As String = reportTxt.ToUpper
-                tbxReport.Text = upperTxt
+                tbxReport.Text = reportTxt.ToUpper
             Else
                 tbxReport.Text = reportTxt
             End If
@@ -275,9 +265,7 @@ Public Class MainDialog2013
             'Gather pipe network information
             Dim networkIds As ObjectIdCollection = doc.GetPipeNetworkIds
             reportTxt = "Number of Pipe Networks: " & networkIds.Count
-            For Each netItem In networkIds
-                Dim netw As ObjectId = Nothing
-                netw = netItem
+            For Each netw As ObjectId In networkIds
                 Dim curNetwork As Network
                 Dim message As String = Nothing
                 curNetwork = TryCast(netw.GetObject(OpenMode.ForRead), Network)
@@ -290,9 +278,7 @@ Public Class MainDialog2013
                 'Gather counts of structure types
                 If cbxStructureType.Checked Then
                     Dim structTyp As New Collections.Generic.List(Of String)
-                    For Each subitem In structIds
-                        Dim iStructId As ObjectId = Nothing
-                        iStructId = subitem
+                    For Each iStructId As ObjectId In structIds
                         Dim iStructure As [Structure]
                         iStructure = TryCast(iStructId.GetObject(OpenMode.ForRead), [Structure])
                         'Part is not a InvertPoint; do not try to find information on the part.
@@ -334,9 +320,7 @@ Public Class MainDialog2013
                     'Gather count of each structure type
                     For Each sizeName In structTyp
                         Dim structCount As Integer = 0
-                        For Each subitem In structIds
-                            Dim iStructId As ObjectId = Nothing
-                            iStructId = subitem
+                        For Each iStructId As ObjectId In structIds
                             Dim iStructure As [Structure]
                             iStructure = TryCast(iStructId.GetObject(OpenMode.ForRead), [Structure])
                             'Part is not a InvertPoint; do not try to find information on the part.
@@ -354,9 +338,7 @@ Public Class MainDialog2013
                 'Gather counts of pipes
                 Dim pipeIds As ObjectIdCollection = curNetwork.GetPipeIds
                 Dim pipeTyp As New Collections.Generic.List(Of String)
-                For Each subitem In pipeIds
-                    Dim pipeId As ObjectId = Nothing
-                    pipeId = subitem
+                For Each pipeId As ObjectId In pipeIds
                     Dim ipipe As Pipe
                     ipipe = TryCast(pipeId.GetObject(OpenMode.ForRead), Pipe)
                     Dim pipeSize As String = ipipe.PartSizeName
@@ -393,9 +375,7 @@ Public Class MainDialog2013
                 'Gather count of each pipe type
                 For Each item In pipeTyp
                     Dim length As Double = 0.0
-                    For Each subitem In pipeIds
-                        Dim pipeId As ObjectId = Nothing
-                        pipeId = subitem
+                    For Each pipeId As ObjectId In pipeIds
                         Dim ipipe As Pipe
                         ipipe = TryCast(pipeId.GetObject(OpenMode.ForRead), Pipe)
                         Dim pipeSize As String = ipipe.PartSizeName
@@ -429,15 +409,11 @@ Public Class MainDialog2013
                 'Gather count of each structure type
                 For Each sizeName In structSizesDone
                     Dim structCount As Integer = 0
-                    For Each item In networkIds
-                        Dim net As ObjectId = Nothing
-                        net = item
+                    For Each net As ObjectId In networkIds
                         Dim curNetwork As Network
                         curNetwork = TryCast(net.GetObject(OpenMode.ForRead), Network)
                         Dim structIds As ObjectIdCollection = curNetwork.GetStructureIds
-                        For Each subitem In structIds
-                            Dim iStructId As ObjectId = Nothing
-                            iStructId = subitem
+                        For Each iStructId As ObjectId In structIds
                             Dim iStructure As [Structure]
                             iStructure = TryCast(iStructId.GetObject(OpenMode.ForRead), [Structure])
                             If Not iStructure.PartType = 101 Then
@@ -457,15 +433,11 @@ Public Class MainDialog2013
             pipeSizesDone.Sort()
             For Each item In pipeSizesDone
                 Dim length As Double = 0.0
-                For Each subitem In networkIds
-                    Dim net As ObjectId = Nothing
-                    net = subitem
+                For Each net As ObjectId In networkIds
                     Dim iNetwork As Network
                     iNetwork = TryCast(net.GetObject(OpenMode.ForRead), Network)
                     Dim pipeIds As ObjectIdCollection = iNetwork.GetPipeIds
-                    For Each thing In pipeIds
-                        Dim pipeId As ObjectId = Nothing
-                        pipeId = thing
+                    For Each pipeId As ObjectId In pipeIds
                         Dim ipipe As Pipe
                         ipipe = TryCast(pipeId.GetObject(OpenMode.ForRead), Pipe)
                         Dim pipeSize As String = ipipe.PartSizeName
@@ -539,7 +511,6 @@ Public Class MainDialog2013
                 pTxt.TextStyleId = General.GetTextStyleID(Me.cbxStyle.Text)
 
                 'Request point for MTEXT location
-                Dim pt3dTxtloc As Autodesk.AutoCAD.Geometry.Point3d
                 Dim ptoTxtloc As New Autodesk.AutoCAD.EditorInput.PromptPointOptions(vbLf & "Pick text insertion point: ")
                 ' Enter without a point is refused. Any status other than OK leaves before the
                 ' MTEXT is added, and the uncommitted transaction adds nothing.
@@ -548,7 +519,7 @@ Public Class MainDialog2013
                 If Not prTxtloc.Status = Autodesk.AutoCAD.EditorInput.PromptStatus.OK Then
                     Exit Sub
                 End If
-                pTxt.Location = New Autodesk.AutoCAD.Geometry.Point3d(prTxtloc.Value.X, prTxtloc.Value.Y, prTxtloc.Value.Z)
+                pTxt.Location = prTxtloc.Value
 
                 ' Set the Text for the mtext
                 pTxt.Contents = Me.tbxReport.Text
