@@ -65,17 +65,13 @@ Public Class AppLicenseCheck
         End If
 
         If authorized = True Or devAuth = True Then
-            'Main app code goes here.
-
-            'Drawing database
-            Dim database As Database = Application.DocumentManager.MdiActiveDocument.Database
-            Dim doc2 As Autodesk.Civil.ApplicationServices.CivilDocument = Autodesk.Civil.ApplicationServices.CivilApplication.ActiveDocument
+            Dim civilDoc As Autodesk.Civil.ApplicationServices.CivilDocument = Autodesk.Civil.ApplicationServices.CivilApplication.ActiveDocument
 
             'Checks for pipe and pressure pipe networks
-            Dim pipeNetworkIds As ObjectIdCollection = doc2.GetPipeNetworkIds
-            Dim pressurePipeNetworkIds As ObjectIdCollection = doc2.GetPressurePipeNetworkIds
+            Dim pipeNetworkIds As ObjectIdCollection = civilDoc.GetPipeNetworkIds
+            Dim pressurePipeNetworkIds As ObjectIdCollection = civilDoc.GetPressurePipeNetworkIds
 
-            Using tr As Transaction = database.TransactionManager.StartTransaction()
+            Using tr As Transaction = db.TransactionManager.StartTransaction()
                 If pipeNetworkIds.Count <> 0 Or pressurePipeNetworkIds.Count <> 0 Then
                     Using pipeWindow As New MainDialog2013()
                         Application.ShowModalDialog(pipeWindow)

@@ -72,21 +72,21 @@ Public Class General
 
     Public Shared Function GetTextAnnotative(ByVal txtid As ObjectId) As AnnotativeStates
         'get annotative states
-        Dim txtannsplit As AnnotativeStates = AnnotativeStates.False
+        Dim annotativeState As AnnotativeStates = AnnotativeStates.False
         Dim adoc As Document = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
         Dim db As Database = adoc.Database
         Using trans As Transaction = db.TransactionManager.StartTransaction()
             Dim ts As TextStyleTableRecord
             ts = TryCast(txtid.GetObject(OpenMode.ForRead), TextStyleTableRecord)
             If ts.Annotative = AnnotativeStates.True Then
-                txtannsplit = AnnotativeStates.True
+                annotativeState = AnnotativeStates.True
             End If
             If ts.Annotative = AnnotativeStates.NotApplicable Then
-                txtannsplit = AnnotativeStates.NotApplicable
+                annotativeState = AnnotativeStates.NotApplicable
             End If
             trans.Commit()
         End Using
-        Return txtannsplit
+        Return annotativeState
     End Function
 
     Public Shared Function GetTextStyleTextHeight(ByVal txtid As ObjectId) As Double

@@ -6,7 +6,7 @@ Public Class Help
 
 
     Private Sub Help_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        lblVersion.Text = "App Version: " & String.Format("{0}", My.Application.Info.Version.ToString)
+        lblVersion.Text = "App Version: " & My.Application.Info.Version.ToString
     End Sub
 
     ''' <summary>

@@ -204,9 +204,9 @@ Public Class MainDialog2013
         e.Handled = Char.IsLetter(e.KeyChar)
     End Sub
     Private Sub cbxStyle_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxStyle.SelectedIndexChanged
-        ' A result of 0 is treated as an annotative style. The height box is locked and holds the
-        ' word Annotative, which ReportMTEXT tests for.
-        If General.GetTextAnnotative(General.GetTextStyleID(Me.cbxStyle.Text)) = 0 Then
+        ' For an annotative style the height box is locked and holds the word Annotative, which
+        ' ReportMTEXT tests for.
+        If General.GetTextAnnotative(General.GetTextStyleID(Me.cbxStyle.Text)) = AnnotativeStates.True Then
             tbxTxtHt.Enabled = False
             tbxTxtHt.Text = "Annotative"
         Else
@@ -529,7 +529,7 @@ Public Class MainDialog2013
                 'Set the text height based on the selected style of the MTEXT
                 If Me.tbxTxtHt.Text = "Annotative" Then
                     ' The height is not set in this branch.
-                    pTxt.Annotative = 0
+                    pTxt.Annotative = AnnotativeStates.True
                 Else
                     ' CDbl follows the current culture. Text that is not a number is refused, and
                     ' the uncommitted transaction adds nothing.

@@ -92,7 +92,6 @@ Namespace Autodesk.AutoCAD.DatabaseServices
         ForWrite
     End Enum
 
-    ''' <summary>0 is the annotative state, as the plug-in's callers read it.</summary>
     Public Enum AnnotativeStates
         [True] = 0
         [False] = 1
