@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Runtime.InteropServices
 Imports BRIVERIA
 
 ''' <summary>The help dialog, opened from the quantities dialog's Help button.</summary>
@@ -35,48 +36,52 @@ Public Class HelpTests
         Assert.Equal("OK Cancel", String.Join(" ", results))
     End Sub
 
+    <DllImport("libc")> Private Shared Function dup(fd As Integer) As Integer
+    End Function
+    <DllImport("libc")> Private Shared Function dup2(fd As Integer, toFd As Integer) As Integer
+    End Function
+
     <Fact>
     Public Sub EachLinkIsMarkedVisitedAndOpenedInTheDefaultBrowser()
-        ' No Internet Explorer is on PATH. Mono's shell opens an address by running the program of
-        ' that name found on PATH (its xdg-open step never starts, mono/mono#19836), so each address
-        ' names a script here that records it.
+        ' The browser stand-in's launchers on PATH, its output (standard output, which it shares
+        ' with this process) kept in a file.
         Dim expected As String() = {"http://www.contoso-engineering.example",
             "http://apps.exchange.autodesk.com/CIV3D/list/search?facet=author/Contoso+Engineering%2c+LLC",
             "https://www.facebook.com/ContosoEngineering?ref=hl", "http://www.linkedin.com/company/contoso-engineering?trk=tyah",
             "http://www.youtube.com/user/contosoengineering?feature=mhee"}
-        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
-        Dim opened As String = Path.Combine(folder, "opened.txt")
-        For Each url As String In expected
-            Directory.CreateDirectory(Path.GetDirectoryName(folder & "/" & url))
-            File.WriteAllText(folder & "/" & url, "#!/bin/sh" & vbLf & "echo ""${0#" & folder & "/}"" >> """ & opened & """" & vbLf)
-        Next
-        Diagnostics.Process.Start("chmod", "-R +x " & folder).WaitForExit()
+        Dim standIn As String = AppDomain.CurrentDomain.BaseDirectory.Replace(Path.Combine("tests", "bin"), Path.Combine("stubs", "Browser", "bin"))
+        Dim opened As String = Path.GetTempFileName()
         Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", folder & ":" & oldPath)
+        Environment.SetEnvironmentVariable("PATH", standIn & ":" & oldPath)
+        Dim oldOut As Integer = dup(1)
         Dim visited As New List(Of Boolean)
-        Try
-            OpenDrawing(Drawing)
-            Answer(AddressOf ShowMainDialog,
-                ClickHelp,
-                Sub(f)
-                    Dim help As Help = CType(f, Help)
-                    For Each link As LinkLabel In {help.linkMELMEVEX, help.linkExchange, help.linkFacebook, help.linkLinkedIn, help.linkYouTube}
-                        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
-                        visited.Add(link.LinkVisited)
-                    Next
-                    f.Close()
-                End Sub,
-                Sub(f) f.Close())
-        Finally
-            Environment.SetEnvironmentVariable("PATH", oldPath)
-        End Try
+        Using output As New FileStream(opened, FileMode.Create, FileAccess.Write, FileShare.ReadWrite)
+            dup2(output.SafeFileHandle.DangerousGetHandle().ToInt32(), 1)
+            Try
+                OpenDrawing(Drawing)
+                Answer(AddressOf ShowMainDialog,
+                    ClickHelp,
+                    Sub(f)
+                        Dim help As Help = CType(f, Help)
+                        For Each link As LinkLabel In {help.linkMELMEVEX, help.linkExchange, help.linkFacebook, help.linkLinkedIn, help.linkYouTube}
+                            GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+                            visited.Add(link.LinkVisited)
+                        Next
+                        f.Close()
+                    End Sub,
+                    Sub(f) f.Close())
+            Finally
+                dup2(oldOut, 1)
+                Environment.SetEnvironmentVariable("PATH", oldPath)
+            End Try
+        End Using
         Dim lines As String() = {}
         For tries As Integer = 1 To 100
-            If File.Exists(opened) Then lines = File.ReadAllLines(opened)
+            lines = File.ReadAllLines(opened).Where(Function(line) line.StartsWith("Browser stand-in: ")).ToArray()
             If lines.Length = expected.Length Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.Equal(expected.OrderBy(Function(s) s), lines.OrderBy(Function(s) s))
+        Assert.Equal(expected.Select(Function(url) "Browser stand-in: opening " & url).OrderBy(Function(s) s), lines.OrderBy(Function(s) s))
         Assert.All(visited, Sub(v) Assert.True(v))
     End Sub
 End Class
